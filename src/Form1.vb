@@ -198,20 +198,20 @@ Public Class Form1
                     End If
                 ElseIf ListBox1.SelectedItems.Count = ListBox1.Items.Count Then
                     If MsgBox("Are you sure to end ALL processes? If you click Yes, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox1.SelectedItems.Count - 1
+                        For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe""", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat""", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com""", AppWinStyle.MinimizedFocus)
-                            ListBox1.Items.Remove(ListBox1.SelectedItems)
+                            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox1.SelectedItems.Count > 1 Then
                     If MsgBox("Are you sure to end these processes? If you end a system process, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox1.SelectedItems.Count - 1
+                        For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe""", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat""", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com""", AppWinStyle.MinimizedFocus)
-                            ListBox1.Items.Remove(ListBox1.SelectedItems)
+                            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 Else
@@ -232,20 +232,20 @@ Public Class Form1
                     End If
                 ElseIf ListBox1.SelectedItems.Count = ListBox1.Items.Count Then
                     If MsgBox("Terminare TUTTI i processi? Se si clicca Sì, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox1.SelectedItems.Count - 1
+                        For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe""", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat""", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com""", AppWinStyle.MinimizedFocus)
-                            ListBox1.Items.Remove(ListBox1.SelectedItems)
+                            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox1.SelectedItems.Count > 1 Then
                     If MsgBox("Terminare questi processi? Se si termina un processo di sistema, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox1.SelectedItems.Count - 1
+                        For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe""", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat""", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com""", AppWinStyle.MinimizedFocus)
-                            ListBox1.Items.Remove(ListBox1.SelectedItems)
+                            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 End If
@@ -316,20 +316,20 @@ Public Class Form1
                     End If
                 ElseIf ListBox1.SelectedItems.Count = ListBox1.Items.Count Then
                     If MsgBox("Are you sure to force end ALL processes? If you click Yes, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox1.SelectedItems.Count - 1
+                        For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe"" /f", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat"" /f", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com"" /f", AppWinStyle.MinimizedFocus)
-                            ListBox1.Items.Remove(ListBox1.SelectedItems)
+                            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox1.SelectedItems.Count > 1 Then
                     If MsgBox("Are you sure to force end these processes? If you end a system process, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox1.SelectedItems.Count - 1
+                        For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe"" /f", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat"" /f", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com"" /f", AppWinStyle.MinimizedFocus)
-                            ListBox1.Items.Remove(ListBox1.SelectedItems)
+                            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 Else
@@ -350,20 +350,20 @@ Public Class Form1
                     End If
                 ElseIf ListBox1.SelectedItems.Count = ListBox1.Items.Count Then
                     If MsgBox("Forzare il termine di TUTTI i processi? Se si clicca Sì, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox1.SelectedItems.Count - 1
+                        For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe"" /f", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat"" /f", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com"" /f", AppWinStyle.MinimizedFocus)
-                            ListBox1.Items.Remove(ListBox1.SelectedItems)
+                            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox1.SelectedItems.Count > 1 Then
                     If MsgBox("Forzare il termine di questi processi? Se si termina un processo di sistema, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox1.SelectedItems.Count - 1
+                        For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe"" /f", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat"" /f", AppWinStyle.MinimizedFocus)
                             Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com"" /f", AppWinStyle.MinimizedFocus)
-                            ListBox1.Items.Remove(ListBox1.SelectedItems)
+                            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 End If
@@ -395,16 +395,16 @@ Public Class Form1
                     End If
                 ElseIf ListBox2.SelectedItems.Count = ListBox2.Items.Count Then
                     If MsgBox("Are you sure to end with PID ALL processes? If you click Yes, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox2.SelectedItems.Count - 1
-                            Shell("taskkill /pid " & ListBox2.SelectedItem.ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
-                            ListBox2.Items.Remove(ListBox2.SelectedItem)
+                        For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
+                            ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox2.SelectedItems.Count > 1 Then
                     If MsgBox("Are you sure to end with PID these processes? If you end a system process, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox2.SelectedItems.Count - 1
-                            Shell("taskkill /pid " & ListBox2.SelectedItem.ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
-                            ListBox2.Items.Remove(ListBox2.SelectedItem)
+                        For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
+                            ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 Else
@@ -423,16 +423,16 @@ Public Class Form1
                     End If
                 ElseIf ListBox2.SelectedItems.Count = ListBox2.Items.Count Then
                     If MsgBox("Terminare con PID TUTTI i processi? Se si clicca Sì, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox2.SelectedItems.Count - 1
-                            Shell("taskkill /pid " & ListBox2.SelectedItem.ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
-                            ListBox2.Items.Remove(ListBox2.SelectedItem)
+                        For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
+                            ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox2.SelectedItems.Count > 1 Then
                     If MsgBox("Terminare con PID questi processi? Se si termina un processo di sistema, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox2.SelectedItems.Count - 1
-                            Shell("taskkill /pid " & ListBox2.SelectedItem.ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
-                            ListBox2.Items.Remove(ListBox2.SelectedItem)
+                        For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
+                            ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 End If
@@ -491,16 +491,16 @@ Public Class Form1
                     End If
                 ElseIf ListBox2.SelectedItems.Count = ListBox2.Items.Count Then
                     If MsgBox("Are you sure to force end with PID ALL processes? If you click Yes, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox2.SelectedItems.Count - 1
-                            Shell("taskkill /pid " & ListBox2.SelectedItem.ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
-                            ListBox2.Items.Remove(ListBox2.SelectedItem)
+                        For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
+                            ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox2.SelectedItems.Count > 1 Then
                     If MsgBox("Are you sure to force end with PID these processes? If you end a system process, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox2.SelectedItems.Count - 1
-                            Shell("taskkill /pid " & ListBox2.SelectedItem.ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
-                            ListBox2.Items.Remove(ListBox2.SelectedItem)
+                        For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
+                            ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 Else
@@ -519,16 +519,16 @@ Public Class Form1
                     End If
                 ElseIf ListBox2.SelectedItems.Count = ListBox2.Items.Count Then
                     If MsgBox("Forzare il termine con PID di TUTTI i processi? Se si clicca Sì, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox2.SelectedItems.Count - 1
-                            Shell("taskkill /pid " & ListBox2.SelectedItem.ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
-                            ListBox2.Items.Remove(ListBox2.SelectedItem)
+                        For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
+                            ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox2.SelectedItems.Count > 1 Then
                     If MsgBox("Forzare il termine con PID di questi processi? Se si termina un processo di sistema, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                        For i As Integer = 0 To ListBox2.SelectedItems.Count - 1
-                            Shell("taskkill /pid " & ListBox2.SelectedItem.ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
-                            ListBox2.Items.Remove(ListBox2.SelectedItem)
+                        For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
+                            ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 End If

@@ -71,6 +71,14 @@ Public MustInherit Class ProgramTest
              End Sub)
     End Sub
 
+    ''' <summary>The next modal dialog is Form3: number is given and confirmed.</summary>
+    Friend Sub GiveNumber(number As Integer)
+        Fill(Sub(dialog)
+                 CType(dialog, Form3).NumericUpDown1.Value = number
+                 CType(dialog, Form3).Button1.PerformClick()
+             End Sub)
+    End Sub
+
     ''' <summary>The next modal dialog is handed to answer, which fills and closes it.</summary>
     Friend Sub Fill(answer As Action(Of Form))
         Answers.Enqueue(answer)
@@ -85,10 +93,14 @@ Public MustInherit Class ProgramTest
         Dim ui As New Thread(
             Sub()
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                ' A dialog stays visible for a moment after its answer; it counts again once hidden.
+                Dim answered As Form = Nothing
                 AddHandler timer.Tick,
                     Sub()
-                        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                        If answered IsNot Nothing AndAlso Not answered.Visible Then answered = Nothing
+                        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f IsNot answered)
                         If dialog Is Nothing Then Return
+                        answered = dialog
                         If Answers.Count = 0 Then
                             failure = New Exception("Unexpected dialog: " & dialog.Text)
                             dialog.Close()
