@@ -93,26 +93,31 @@ Public MustInherit Class ProgramTest
         Dim ui As New Thread(
             Sub()
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-                ' A dialog stays visible for a moment after its answer; it counts again once hidden.
-                Dim answered As Form = Nothing
+                ' A dialog stays visible for a moment after its answer, and while a dialog that its
+                ' answer opened is up; it counts again once hidden. Answers run from the dialog's own
+                ' message loop, so that the timer keeps answering the dialogs they open.
+                Dim answered As New List(Of Form)
                 AddHandler timer.Tick,
                     Sub()
-                        If answered IsNot Nothing AndAlso Not answered.Visible Then answered = Nothing
-                        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f IsNot answered)
+                        answered.RemoveAll(Function(f) Not f.Visible)
+                        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
                         If dialog Is Nothing Then Return
-                        answered = dialog
-                        If Answers.Count = 0 Then
-                            failure = New Exception("Unexpected dialog: " & dialog.Text)
-                            dialog.Close()
-                        Else
-                            Answers.Dequeue()(dialog)
-                        End If
+                        answered.Add(dialog)
+                        Dim answer As Action(Of Form) = If(Answers.Count = 0, Sub(unexpected) Throw New Exception("Unexpected dialog: " & unexpected.Text), Answers.Dequeue())
+                        dialog.BeginInvoke(Sub()
+                                               Try
+                                                   answer(dialog)
+                                               Catch ex As Exception
+                                                   failure = If(failure, ex)
+                                                   dialog.Close()
+                                               End Try
+                                           End Sub)
                     End Sub
                 timer.Start()
                 Try
                     body(ProcessEnder.My.MyProject.Forms)
                 Catch ex As Exception
-                    failure = ex
+                    failure = If(failure, ex)
                 Finally
                     timer.Dispose()
                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -123,7 +128,7 @@ Public MustInherit Class ProgramTest
             End Sub)
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
-        ui.Join()
+        If Not ui.Join(60000) Then Throw New TimeoutException("The forms did not return.")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Assert.Empty(Answers)
     End Sub
@@ -135,6 +140,14 @@ Public MustInherit Class ProgramTest
         forms.Select_language.Button1.PerformClick()
         Return forms.Form1
     End Function
+
+    ''' <summary>Answers the Password form that the start opened, and its message box.</summary>
+    Friend Sub EnterPassword(forms As ProcessEnder.My.MyProject.MyForms, password As String, remember As Boolean)
+        forms.Password.TextBox1.Text = password
+        forms.Password.CheckBox1.Checked = remember
+        Reply(DialogResult.OK)
+        forms.Password.Button1.PerformClick()
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each p As Process In Started
