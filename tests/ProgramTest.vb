@@ -97,12 +97,14 @@ Public MustInherit Class ProgramTest
                 ' answer opened is up; it counts again once hidden. Answers run from the dialog's own
                 ' message loop, so that the timer keeps answering the dialogs they open.
                 Dim answered As New List(Of Form)
+                Dim hidden As EventHandler = Sub(dialog, e) If Not CType(dialog, Form).Visible Then answered.Remove(dialog)
                 AddHandler timer.Tick,
                     Sub()
-                        answered.RemoveAll(Function(f) Not f.Visible)
                         Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
                         If dialog Is Nothing Then Return
                         answered.Add(dialog)
+                        RemoveHandler dialog.VisibleChanged, hidden
+                        AddHandler dialog.VisibleChanged, hidden
                         Dim answer As Action(Of Form) = If(Answers.Count = 0, Sub(unexpected) Throw New Exception("Unexpected dialog: " & unexpected.Text), Answers.Dequeue())
                         dialog.BeginInvoke(Sub()
                                                Try
