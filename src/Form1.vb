@@ -37,24 +37,29 @@ Public Class Form1
         ' on it.
         Dim Processes() As Process = Process.GetProcesses()
         For Each p As Process In Processes
-            ' ListBox2 is filled whatever the language. The PID commands rely on this "id: name"
-            ' layout, which puts the PID first.
-            ListBox2.Items.Add(p.Id & ": " & p.ProcessName)
-            If p.Responding Then
-                ' ListBox1 text begins with ProcessName and then ": ". The name commands cut the
-                ' name back out of this text by character count.
-                If SelectedLanguage = "English" Then
-                    ListBox1.Items.Add(p.ProcessName & ": " & "Responds: Yes, PID: " & p.Id)
-                ElseIf SelectedLanguage = "Italiano" Then
-                    ListBox1.Items.Add(p.ProcessName & ": " & "Risponde: Sì, PID: " & p.Id)
+            Try
+                ' ListBox2 is filled whatever the language. The PID commands rely on this "id: name"
+                ' layout, which puts the PID first.
+                ListBox2.Items.Add(p.Id & ": " & p.ProcessName)
+                If p.Responding Then
+                    ' ListBox1 text begins with ProcessName and then ": ". The name commands cut the
+                    ' name back out of this text by character count, or at ": Responds"/": Risponde".
+                    If SelectedLanguage = "English" Then
+                        ListBox1.Items.Add(p.ProcessName & ": " & "Responds: Yes, PID: " & p.Id)
+                    ElseIf SelectedLanguage = "Italiano" Then
+                        ListBox1.Items.Add(p.ProcessName & ": " & "Risponde: Sì, PID: " & p.Id)
+                    End If
+                Else
+                    If SelectedLanguage = "English" Then
+                        ListBox1.Items.Add(p.ProcessName & ": " & "Responds: No, PID: " & p.Id)
+                    ElseIf SelectedLanguage = "Italiano" Then
+                        ListBox1.Items.Add(p.ProcessName & ": " & "Risponde: No, PID: " & p.Id)
+                    End If
                 End If
-            Else
-                If SelectedLanguage = "English" Then
-                    ListBox1.Items.Add(p.ProcessName & ": " & "Responds: No, PID: " & p.Id)
-                ElseIf SelectedLanguage = "Italiano" Then
-                    ListBox1.Items.Add(p.ProcessName & ": " & "Risponde: No, PID: " & p.Id)
-                End If
-            End If
+            Catch ex As InvalidOperationException
+                ' Under Mono a process that ends after the snapshot has no name left to read. It
+                ' is not listed, as in a snapshot taken a moment later.
+            End Try
         Next
         Me.Show()
         ' Designer texts are English, so only Italian needs to be set here. No other language
@@ -121,20 +126,25 @@ Public Class Form1
         ListBox2.Items.Clear()
         Dim Processes() As Process = Process.GetProcesses()
         For Each p As Process In Processes
-            ListBox2.Items.Add(p.Id & ": " & p.ProcessName)
-            If p.Responding Then
-                If SelectedLanguage = "English" Then
-                    ListBox1.Items.Add(p.ProcessName & ": " & "Responds: Yes, PID: " & p.Id)
-                ElseIf SelectedLanguage = "Italiano" Then
-                    ListBox1.Items.Add(p.ProcessName & ": " & "Risponde: Sì, PID: " & p.Id)
+            Try
+                ListBox2.Items.Add(p.Id & ": " & p.ProcessName)
+                If p.Responding Then
+                    If SelectedLanguage = "English" Then
+                        ListBox1.Items.Add(p.ProcessName & ": " & "Responds: Yes, PID: " & p.Id)
+                    ElseIf SelectedLanguage = "Italiano" Then
+                        ListBox1.Items.Add(p.ProcessName & ": " & "Risponde: Sì, PID: " & p.Id)
+                    End If
+                Else
+                    If SelectedLanguage = "English" Then
+                        ListBox1.Items.Add(p.ProcessName & ": " & "Responds: No, PID: " & p.Id)
+                    ElseIf SelectedLanguage = "Italiano" Then
+                        ListBox1.Items.Add(p.ProcessName & ": " & "Risponde: No, PID: " & p.Id)
+                    End If
                 End If
-            Else
-                If SelectedLanguage = "English" Then
-                    ListBox1.Items.Add(p.ProcessName & ": " & "Responds: No, PID: " & p.Id)
-                ElseIf SelectedLanguage = "Italiano" Then
-                    ListBox1.Items.Add(p.ProcessName & ": " & "Risponde: No, PID: " & p.Id)
-                End If
-            End If
+            Catch ex As InvalidOperationException
+                ' Under Mono a process that ends after the snapshot has no name left to read. It
+                ' is not listed, as in a snapshot taken a moment later.
+            End Try
         Next
     End Sub
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
@@ -178,7 +188,9 @@ Public Class Form1
                 ' Digits must not exceed the item text length, or Substring throws
                 ' ArgumentOutOfRangeException. It must equal the name length to target the right
                 ' image. For example, "notepad: Responds: Yes, PID: 42" with Digits 7 gives
-                ' "notepad", then "notepad.exe". Digits 4 would give "note".
+                ' "notepad", then "notepad.exe". Digits 4 would give "note". Digits is used for a
+                ' single entry only: several entries are each cut at their own ": Responds", as
+                ' their names can differ in length.
                 Dim Digits As Integer = Form3.digits
                 ' Count = 1 is tested before Count = Items.Count. A list with a single item
                 ' therefore takes the single-process branch, not the "ALL" one. No branch runs
@@ -199,18 +211,18 @@ Public Class Form1
                 ElseIf ListBox1.SelectedItems.Count = ListBox1.Items.Count Then
                     If MsgBox("Are you sure to end ALL processes? If you click Yes, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe""", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat""", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".exe""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".bat""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".com""", AppWinStyle.MinimizedFocus)
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox1.SelectedItems.Count > 1 Then
                     If MsgBox("Are you sure to end these processes? If you end a system process, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe""", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat""", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".exe""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".bat""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".com""", AppWinStyle.MinimizedFocus)
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
@@ -233,18 +245,18 @@ Public Class Form1
                 ElseIf ListBox1.SelectedItems.Count = ListBox1.Items.Count Then
                     If MsgBox("Terminare TUTTI i processi? Se si clicca Sì, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe""", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat""", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".exe""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".bat""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".com""", AppWinStyle.MinimizedFocus)
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox1.SelectedItems.Count > 1 Then
                     If MsgBox("Terminare questi processi? Se si termina un processo di sistema, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe""", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat""", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".exe""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".bat""", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".com""", AppWinStyle.MinimizedFocus)
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
@@ -317,18 +329,18 @@ Public Class Form1
                 ElseIf ListBox1.SelectedItems.Count = ListBox1.Items.Count Then
                     If MsgBox("Are you sure to force end ALL processes? If you click Yes, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe"" /f", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat"" /f", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".exe"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".bat"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".com"" /f", AppWinStyle.MinimizedFocus)
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox1.SelectedItems.Count > 1 Then
                     If MsgBox("Are you sure to force end these processes? If you end a system process, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe"" /f", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat"" /f", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".exe"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".bat"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Responds")) & ".com"" /f", AppWinStyle.MinimizedFocus)
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
@@ -351,18 +363,18 @@ Public Class Form1
                 ElseIf ListBox1.SelectedItems.Count = ListBox1.Items.Count Then
                     If MsgBox("Forzare il termine di TUTTI i processi? Se si clicca Sì, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe"" /f", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat"" /f", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".exe"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".bat"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".com"" /f", AppWinStyle.MinimizedFocus)
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox1.SelectedItems.Count > 1 Then
                     If MsgBox("Forzare il termine di questi processi? Se si termina un processo di sistema, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox1.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".exe"" /f", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".bat"" /f", AppWinStyle.MinimizedFocus)
-                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, Digits) & ".com"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".exe"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".bat"" /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /im """ & ListBox1.SelectedItems(i).ToString.Substring(0, ListBox1.SelectedItems(i).ToString.IndexOf(": Risponde")) & ".com"" /f", AppWinStyle.MinimizedFocus)
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
@@ -376,7 +388,8 @@ Public Class Form1
     ''' <summary>
     ''' Ends ListBox2 processes by PID. ListBox2 text starts with the PID, so Digits must equal the
     ''' PID's digit count. For example, "1234: notepad" with Digits 4 gives "1234", while Digits 3
-    ''' would give "123", a different PID. Button6 and MenuItem19 forward here.
+    ''' would give "123", a different PID. Several entries are each cut at their own ":", as their
+    ''' PIDs can differ in digit count. Button6 and MenuItem19 forward here.
     ''' </summary>
     Private Sub MenuItem12_Click(sender As System.Object, e As System.EventArgs) Handles MenuItem12.Click
         If SelectedLanguage = "English" Then
@@ -396,14 +409,14 @@ Public Class Form1
                 ElseIf ListBox2.SelectedItems.Count = ListBox2.Items.Count Then
                     If MsgBox("Are you sure to end with PID ALL processes? If you click Yes, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, ListBox2.SelectedItems(i).ToString.IndexOf(":")), AppWinStyle.MinimizedFocus)
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox2.SelectedItems.Count > 1 Then
                     If MsgBox("Are you sure to end with PID these processes? If you end a system process, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, ListBox2.SelectedItems(i).ToString.IndexOf(":")), AppWinStyle.MinimizedFocus)
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
@@ -424,14 +437,14 @@ Public Class Form1
                 ElseIf ListBox2.SelectedItems.Count = ListBox2.Items.Count Then
                     If MsgBox("Terminare con PID TUTTI i processi? Se si clicca Sì, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, ListBox2.SelectedItems(i).ToString.IndexOf(":")), AppWinStyle.MinimizedFocus)
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox2.SelectedItems.Count > 1 Then
                     If MsgBox("Terminare con PID questi processi? Se si termina un processo di sistema, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits), AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, ListBox2.SelectedItems(i).ToString.IndexOf(":")), AppWinStyle.MinimizedFocus)
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
@@ -492,14 +505,14 @@ Public Class Form1
                 ElseIf ListBox2.SelectedItems.Count = ListBox2.Items.Count Then
                     If MsgBox("Are you sure to force end with PID ALL processes? If you click Yes, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, ListBox2.SelectedItems(i).ToString.IndexOf(":")) & " /f", AppWinStyle.MinimizedFocus)
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox2.SelectedItems.Count > 1 Then
                     If MsgBox("Are you sure to force end with PID these processes? If you end a system process, your computer will crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, ListBox2.SelectedItems(i).ToString.IndexOf(":")) & " /f", AppWinStyle.MinimizedFocus)
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
@@ -520,14 +533,14 @@ Public Class Form1
                 ElseIf ListBox2.SelectedItems.Count = ListBox2.Items.Count Then
                     If MsgBox("Forzare il termine con PID di TUTTI i processi? Se si clicca Sì, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, ListBox2.SelectedItems(i).ToString.IndexOf(":")) & " /f", AppWinStyle.MinimizedFocus)
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
                 ElseIf ListBox2.SelectedItems.Count > 1 Then
                     If MsgBox("Forzare il termine con PID di questi processi? Se si termina un processo di sistema, il computer andrà in crash.", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         For i As Integer = ListBox2.SelectedItems.Count - 1 To 0 Step -1
-                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, Digits) & " /f", AppWinStyle.MinimizedFocus)
+                            Shell("taskkill /pid " & ListBox2.SelectedItems(i).ToString.Substring(0, ListBox2.SelectedItems(i).ToString.IndexOf(":")) & " /f", AppWinStyle.MinimizedFocus)
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If

@@ -7,7 +7,7 @@ Public Class Password
     End Property
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If TextBox1.Text = My.Settings.Password Then
+        If PasswordMatches(TextBox1.Text, My.Settings.Password) Then
             If SelectedLanguage = "English" Then
                 MsgBox("The password is correct.", vbInformation)
             ElseIf SelectedLanguage = "Italiano" Then

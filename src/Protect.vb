@@ -8,7 +8,7 @@ Public Class Protect
         ElseIf TextBox1.Text = "" Then
             MsgBox("Please enter the password.", vbCritical)
         ElseIf TextBox2.Text = TextBox1.Text Then
-            My.Settings.Password = TextBox1.Text
+            My.Settings.Password = HashPassword(TextBox1.Text)
             My.Settings.Save()
             If My.Settings.Password <> "" Then
                 Form1.MenuItem23.Enabled = True

@@ -3,7 +3,7 @@ Public Class Unprotect
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If TextBox1.Text = "" Then
             MsgBox("Please enter the password.", vbCritical)
-        ElseIf TextBox1.Text = My.Settings.Password Then
+        ElseIf PasswordMatches(TextBox1.Text, My.Settings.Password) Then
             My.Settings.Password = ""
             My.Settings.Save()
             Form1.MenuItem23.Checked = False

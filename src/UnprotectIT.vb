@@ -3,7 +3,7 @@ Public Class UnprotectIT
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If TextBox1.Text = "" Then
             MsgBox("Scrivere la password.", vbCritical)
-        ElseIf TextBox1.Text = My.Settings.Password Then
+        ElseIf PasswordMatches(TextBox1.Text, My.Settings.Password) Then
             My.Settings.Password = ""
             My.Settings.Save()
             Form1.MenuItem23.Checked = False

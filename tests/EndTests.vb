@@ -20,14 +20,14 @@ Public Class EndTests
 
     ''' <summary>
     ''' Of three processes in a row the first and the third are selected: both end and leave the list,
-    ''' the one between and every other entry stay.
+    ''' the one between and every other entry stay. The number given fits the first entry at most: the
+    ''' third name is longer, and by PID the number is one more than the first PID's digit count.
     ''' </summary>
     <Theory>
     <InlineData(False)>
     <InlineData(True)>
     Sub ForceEndOfTwoSelectedEndsExactlyThose(byPid As Boolean)
-        Dim a As Process = StartThrowaway(), b As Process = StartThrowaway(), c As Process = StartThrowaway()
-        Assert.Equal(a.Id.ToString().Length, c.Id.ToString().Length)
+        Dim a As Process = StartThrowaway(), b As Process = StartThrowaway(), c As Process = StartThrowaway(15)
         OnUiThread(Sub(forms)
                        Dim main As Form1 = Start(forms, "English")
                        Dim list As ListBox = If(byPid, main.ListBox2, main.ListBox1)
@@ -35,7 +35,7 @@ Public Class EndTests
                        Dim others As List(Of String) = list.Items.Cast(Of String)().Except({entry(a), entry(c)}).ToList()
                        list.SelectedItem = entry(a)
                        list.SelectedItem = entry(c)
-                       GiveNumber(If(byPid, a.Id.ToString().Length, ProgramName(a).Length))
+                       GiveNumber(If(byPid, a.Id.ToString().Length + 1, ProgramName(a).Length))
                        Reply(DialogResult.Yes)
                        If byPid Then main.MenuItem20.PerformClick() Else main.MenuItem18.PerformClick()
                        Assert.True(a.WaitForExit(10000))

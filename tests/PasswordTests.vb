@@ -27,7 +27,8 @@ Public Class PasswordTests
                    End Sub)
         Assert.Equal(expected, Messages)
         Settings.Reload()
-        Assert.Equal("secret", Settings.Password)
+        Assert.DoesNotContain("secret", Settings.Password)
+        Assert.True(PasswordMatches("secret", Settings.Password))
     End Sub
 
     ''' <summary>An empty field, a wrong password (field cleared), then the stored one.</summary>
@@ -35,7 +36,7 @@ Public Class PasswordTests
     <InlineData("English", "The password is correct.", "Please enter the password.", "The password is wrong.", "The processes are now unprotected.")>
     <InlineData("Italiano", "La password è corretta.", "Scrivere la password.", "La password è sbagliata.", "I processi sono ora sprotetti.")>
     Sub UnprotectRemovesThePasswordOnlyWhenItIsGiven(language As String, ParamArray expected As String())
-        Settings.Password = "secret"
+        Settings.Password = HashPassword("secret")
         OnUiThread(Sub(forms)
                        Start(forms, language)
                        EnterPassword(forms, "secret", False)
@@ -59,6 +60,7 @@ Public Class PasswordTests
         Assert.Equal("", Settings.Password)
     End Sub
 
+    ''' <summary>The password here is stored as an earlier version saved it, as it is.</summary>
     <Fact>
     Sub StartAsksTheStoredPasswordUntilItIsRemembered()
         Settings.Password = "secret"

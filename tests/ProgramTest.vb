@@ -28,15 +28,15 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>A copy of sleep under a new unique name, short enough to be the whole process name.</summary>
-    Friend Function NewProgram() As String
-        Dim program As String = Path.Combine(Folder, "pe" & Guid.NewGuid().ToString("N").Substring(0, 10))
+    Friend Function NewProgram(Optional length As Integer = 12) As String
+        Dim program As String = Path.Combine(Folder, "pe" & Guid.NewGuid().ToString("N").Substring(0, length - 2))
         File.Copy("/bin/sleep", program)
         Return program
     End Function
 
     ''' <summary>Starts a throwaway process and waits until it lists under its own name.</summary>
-    Friend Function StartThrowaway() As Process
-        Dim p As Process = Process.Start(NewProgram(), "600")
+    Friend Function StartThrowaway(Optional length As Integer = 12) As Process
+        Dim p As Process = Process.Start(NewProgram(length), "600")
         Started.Add(p)
         WaitFor(Function() Process.GetProcessById(p.Id).ProcessName = ProgramName(p))
         Return p
@@ -155,8 +155,8 @@ Public MustInherit Class ProgramTest
         For Each p As Process In Started
             If Not p.HasExited Then p.Kill()
         Next
-        ' A taskkill that Form1 started and that exits while a form lists the processes would
-        ' break that listing under Mono, so the next test starts only when they are done.
+        ' The taskkill runs that Form1 started end before the next test, so that each test sees
+        ' only its own.
         WaitFor(Function() Process.GetProcessesByName("taskkill").Length = 0)
         Environment.CurrentDirectory = SavedDirectory
         Settings.Password = SavedPassword

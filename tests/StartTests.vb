@@ -37,6 +37,7 @@ Public Class StartTests
         Assert.Equal({"Please enter the program to start."}, Messages)
     End Sub
 
+    ''' <summary>Meanwhile short processes start and end, some of them while the list is read.</summary>
     <Fact>
     Sub RefreshListsTheProcessesAgain()
         Dim ended As Process = StartThrowaway()
@@ -45,7 +46,10 @@ Public Class StartTests
                        Dim started As Process = StartThrowaway()
                        ended.Kill()
                        ended.WaitForExit()
-                       main.MenuItem5.PerformClick()
+                       Dim churn As Process = Process.Start("/bin/sh", "-c ""for i in $(seq 2000); do /bin/true; done""")
+                       Do
+                           main.MenuItem5.PerformClick()
+                       Loop Until churn.HasExited
                        Assert.Contains(NameEntry(started), main.ListBox1.Items.Cast(Of String)())
                        Assert.Contains(PidEntry(started), main.ListBox2.Items.Cast(Of String)())
                        Assert.DoesNotContain(NameEntry(ended), main.ListBox1.Items.Cast(Of String)())
