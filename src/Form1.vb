@@ -226,9 +226,7 @@ Public Class Form1
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
-                Else
                 End If
-            Else
             End If
         ElseIf SelectedLanguage = "Italiano" Then
             Form3.Label1.Text = "Quante lettere è lungo il nome del processo?"
@@ -344,9 +342,7 @@ Public Class Form1
                             ListBox1.Items.Remove(ListBox1.SelectedItems(i))
                         Next
                     End If
-                Else
                 End If
-            Else
             End If
         ElseIf SelectedLanguage = "Italiano" Then
             Form3.Label1.Text = "Quante lettere è lungo il nome del processo?"
@@ -420,9 +416,7 @@ Public Class Form1
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
-                Else
                 End If
-            Else
             End If
         ElseIf SelectedLanguage = "Italiano" Then
             Form3.Label1.Text = "Quante cifre è lungo il PID?"
@@ -516,9 +510,7 @@ Public Class Form1
                             ListBox2.Items.Remove(ListBox2.SelectedItems(i))
                         Next
                     End If
-                Else
                 End If
-            Else
             End If
         ElseIf SelectedLanguage = "Italiano" Then
             Form3.Label1.Text = "Quante cifre è lungo il PID?"
